@@ -697,8 +697,8 @@ Public Class Main
     Private Sub AutomatischMitWindowsStartenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AutomatischMitWindowsStartenToolStripMenuItem.Click
         If NotAutoStarted And AutomatischMitWindowsStartenToolStripMenuItem.Checked = True Then
             If Not IO.File.Exists(AppDataPath & "\za-manager.exe") Then
-                Dim MSGBox As Byte = MsgBox("Um automatisch starten zu können, wird der ZA-Manager sich nach " & AppDataPath & "\za-manager.exe kopieren." & vbNewLine & vbNewLine & "Fortfahren?", MsgBoxStyle.YesNo)
-                If MSGBox = vbYes Then
+                Dim CopyConfirm As Byte = MsgBox("Um automatisch starten zu können, wird der ZA-Manager sich nach " & AppDataPath & "\za-manager.exe kopieren." & vbNewLine & vbNewLine & "Fortfahren?", MsgBoxStyle.YesNo)
+                If CopyConfirm = vbYes Then
                     IO.File.Copy(Application.ExecutablePath, AppDataPath & "\za-manager.exe")
                 Else
                     If AutomatischMitWindowsStartenToolStripMenuItem.Checked = True Then

@@ -1,0 +1,17 @@
+#!/usr/bin/env bash
+# Start script for this machine (not part of the program): gives ZA-Manager what a Windows host has,
+# the Run key of Mono's registry and, without a desktop, a display with a tray, then runs it with mono.
+# Arguments are passed on (noupdate, restarttest).
+set -u
+here=$(cd "$(dirname "$0")" && pwd)
+exe=${ZAM_EXE:-$here/../src/bin/Debug/net48/ZAManager.exe}
+mkdir -p "$HOME/.mono/registry/CurrentUser/software/microsoft/windows/currentversion/run"
+if [ -z "${DISPLAY:-}" ]; then
+  export DISPLAY=:${ZAM_DISPLAY:-77}
+  Xvfb "$DISPLAY" -screen 0 1280x800x24 >/dev/null 2>&1 &
+  sleep 1
+  trayer --edge top --align right --widthtype request --height 24 >/dev/null 2>&1 &
+  sleep 1
+fi
+export MONO_IOMAP=all
+mono "$exe" "$@"
