@@ -1,0 +1,101 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+
+''' <summary>
+''' Shared setup: one UI thread for every form, and the program started as a user starts it, in the
+''' temporary home that tests/run.sh gives the test run.
+''' </summary>
+Public Module Programm
+    Private ReadOnly Work As New BlockingCollection(Of Action)
+    Private ReadOnly Worker As Thread = StartWorker()
+
+    Private Function StartWorker() As Thread
+        Dim T As New Thread(Sub()
+                                For Each Job As Action In Work.GetConsumingEnumerable()
+                                    Job()
+                                Next
+                            End Sub)
+        T.IsBackground = True
+        T.SetApartmentState(ApartmentState.STA)
+        T.Start()
+        Return T
+    End Function
+
+    ''' <summary>Runs Body on the UI thread; its failure fails the test.</summary>
+    Public Sub Run(Body As Action)
+        Dim Failure As ExceptionDispatchInfo = Nothing
+        Dim Done As New ManualResetEventSlim()
+        Work.Add(Sub()
+                     Try
+                         Body()
+                     Catch ex As Exception
+                         Failure = ExceptionDispatchInfo.Capture(ex)
+                     End Try
+                     Done.Set()
+                 End Sub)
+        Done.Wait()
+        If Failure IsNot Nothing Then Failure.Throw()
+    End Sub
+
+    ''' <summary>Lets the forms handle their messages and timers for a while.</summary>
+    Public Sub Pump(Milliseconds As Integer)
+        Dim Until As Date = Now.AddMilliseconds(Milliseconds)
+        Do
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop While Now < Until
+    End Sub
+
+    ''' <summary>Closes every form and clears the program's state and its app-data folder.</summary>
+    Public Sub Reset()
+        With ZAManager.My.MyProject.Forms
+            .Bestätigung = Nothing : .BildBest = Nothing : .Crypt = Nothing : .EnCryptPW = Nothing
+            .ShortZA = Nothing : .Suche = Nothing : .Info = Nothing : .Main = Nothing
+        End With
+        ClearPic1() : ClearPic2() : ClearPic3() : ClearPic4() : ClearPic5() : ClearPic6()
+        Array.Clear(PicChecksum, 0, PicChecksum.Length)
+        CryptPW = Nothing : Restarted = False : SkipConfirm = False : Auswahl = Nothing
+        If Directory.Exists(AppDataPath) Then Directory.Delete(AppDataPath, True)
+        Clipboard.Clear()
+    End Sub
+
+    ''' <summary>Starts the program as the application framework does: Main made, loaded and shown.</summary>
+    Public Function StartMain() As ZAManager.Main
+        ZAManager.My.MyProject.Forms.Main = Nothing
+        Dim M As ZAManager.Main = ZAManager.My.MyProject.Forms.Main
+        M.Show()
+        Pump(300)
+        Return M
+    End Function
+
+    Public Sub WriteConfig(Lines As String)
+        Directory.CreateDirectory(AppDataPath)
+        File.WriteAllText(AppDataPath & "\config.zam", Lines)
+    End Sub
+
+    ''' <summary>Answers the next modal window (a MsgBox or a dialog) once it is open.</summary>
+    Public Sub Answer(Reply As Action(Of Form))
+        Dim Tick As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler Tick.Tick, Sub()
+                                  For Each F As Form In Application.OpenForms
+                                      If F.Modal Then
+                                          Tick.Dispose()
+                                          Reply(F)
+                                          Exit For
+                                      End If
+                                  Next
+                              End Sub
+        Tick.Start()
+    End Sub
+
+    Public Sub AnswerYes()
+        Answer(Sub(F) F.DialogResult = DialogResult.Yes)
+    End Sub
+
+    ''' <summary>Calls a private method of the program, such as Main.SaveTextList.</summary>
+    Public Function CallPrivate(Target As Object, Name As String, ParamArray Args() As Object) As Object
+        Return Target.GetType().GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, Args)
+    End Function
+End Module
