@@ -51,6 +51,7 @@ Partial Class Main
         Me.TextlisteSpeichernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ListeKomplettLöschenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TextlisteDurchsuchenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SchnellzugriffToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.AktuelleZwischenablageLeerenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HilfeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -255,7 +256,7 @@ Partial Class Main
         '
         'ExtrasToolStripMenuItem
         '
-        Me.ExtrasToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TextlisteLadenToolStripMenuItem, Me.TextlisteSpeichernToolStripMenuItem, Me.ListeKomplettLöschenToolStripMenuItem, Me.TextlisteDurchsuchenToolStripMenuItem, Me.ToolStripSeparator1, Me.AktuelleZwischenablageLeerenToolStripMenuItem})
+        Me.ExtrasToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TextlisteLadenToolStripMenuItem, Me.TextlisteSpeichernToolStripMenuItem, Me.ListeKomplettLöschenToolStripMenuItem, Me.TextlisteDurchsuchenToolStripMenuItem, Me.SchnellzugriffToolStripMenuItem, Me.ToolStripSeparator1, Me.AktuelleZwischenablageLeerenToolStripMenuItem})
         Me.ExtrasToolStripMenuItem.Name = "ExtrasToolStripMenuItem"
         Me.ExtrasToolStripMenuItem.Size = New System.Drawing.Size(49, 20)
         Me.ExtrasToolStripMenuItem.Text = "Extras"
@@ -283,6 +284,13 @@ Partial Class Main
         Me.TextlisteDurchsuchenToolStripMenuItem.Name = "TextlisteDurchsuchenToolStripMenuItem"
         Me.TextlisteDurchsuchenToolStripMenuItem.Size = New System.Drawing.Size(240, 22)
         Me.TextlisteDurchsuchenToolStripMenuItem.Text = "Textliste durchsuchen"
+        '
+        'SchnellzugriffToolStripMenuItem
+        '
+        Me.SchnellzugriffToolStripMenuItem.Name = "SchnellzugriffToolStripMenuItem"
+        Me.SchnellzugriffToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Q), System.Windows.Forms.Keys)
+        Me.SchnellzugriffToolStripMenuItem.Size = New System.Drawing.Size(240, 22)
+        Me.SchnellzugriffToolStripMenuItem.Text = "Schnellzugriff"
         '
         'ToolStripSeparator1
         '
@@ -625,6 +633,7 @@ Partial Class Main
     Friend WithEvents UpdateSaveDialog As SaveFileDialog
     Friend WithEvents AufUpdatesPrüfenToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents TextlisteDurchsuchenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SchnellzugriffToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents FehlerMeldenToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem1 As ToolStripMenuItem
     Friend WithEvents MaxEntries As ToolStripTextBox

@@ -745,6 +745,12 @@ Public Class Main
         Suche.Show()
     End Sub
 
+    Private Sub SchnellzugriffToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SchnellzugriffToolStripMenuItem.Click
+        If Ausgabe.Items.Count > 0 Then
+            ShortZA.Show(Me)
+        End If
+    End Sub
+
     Private Sub Save_Tick(sender As Object, e As EventArgs) Handles Save.Tick
         SaveCapturedData()
     End Sub
