@@ -1,7 +1,9 @@
 #!/usr/bin/env bash
 # Start script for this machine (not part of the program): gives ZA-Manager what a Windows host has,
 # the Run key of Mono's registry and, without a desktop, a display with a tray, then runs it with mono.
-# Arguments are passed on (noupdate, restarttest).
+# It also starts the stand-in update server (stubs/update-server.sh) as the program's proxy; ZAM_RELEASE
+# names a newer exe for it to offer, ZAM_NOTES its release notes. Arguments are passed on (noupdate,
+# restarttest).
 set -u
 here=$(cd "$(dirname "$0")" && pwd)
 exe=${ZAM_EXE:-$here/../src/bin/Debug/net48/ZAManager.exe}
@@ -13,5 +15,8 @@ if [ -z "${DISPLAY:-}" ]; then
   trayer --edge top --align right --widthtype request --height 24 >/dev/null 2>&1 &
   sleep 1
 fi
-export MONO_IOMAP=all
+port=${ZAM_UPDATE_PORT:-8377}
+server=$("$here/update-server.sh" "$port" "${XDG_CONFIG_HOME:-$HOME/.config}/zam-update-server/reports.log" ${ZAM_RELEASE:+"$ZAM_RELEASE" "${ZAM_NOTES:-}"})
+trap 'kill "$server"' EXIT
+export http_proxy=http://127.0.0.1:$port MONO_IOMAP=all
 mono "$exe" "$@"
