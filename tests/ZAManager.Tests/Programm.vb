@@ -70,6 +70,12 @@ Public Module Programm
         Return M
     End Function
 
+    '''<summary>The user's click on the tray icon, which shows the main window.</summary>
+    Public Sub ClickTrayIcon(M As ZAManager.Main)
+        CallPrivate(M, "Ico_Click", M.Ico, EventArgs.Empty)
+        Pump(100)
+    End Sub
+
     Public Sub WriteConfig(Lines As String)
         Directory.CreateDirectory(AppDataPath)
         File.WriteAllText(AppDataPath & "\config.zam", Lines)
@@ -90,8 +96,8 @@ Public Module Programm
         Tick.Start()
     End Sub
 
-    Public Sub AnswerYes()
-        Answer(Sub(F) F.DialogResult = DialogResult.Yes)
+    Public Sub AnswerWith(Result As DialogResult)
+        Answer(Sub(F) F.DialogResult = Result)
     End Sub
 
     ''' <summary>Calls a private method of the program, such as Main.SaveTextList.</summary>

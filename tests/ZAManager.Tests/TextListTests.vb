@@ -1,0 +1,119 @@
+Public Class TextListTests
+    Private Function Items(M As ZAManager.Main) As String()
+        Return M.Ausgabe.Items.Cast(Of String)().ToArray()
+    End Function
+
+    ''' <summary>Puts text on the clipboard and lets the CheckClipBoard timer see it.</summary>
+    Private Sub Copy(Text As String)
+        Clipboard.SetText(Text)
+        Pump(1300)
+    End Sub
+
+    <Fact>
+    Public Sub CaptureKeepsNewTextOnTop()
+        Run(Sub()
+                Reset()
+                Dim M = StartMain()
+                M.MaxEntries.Text = "3"
+                Copy("a") : Copy("b") : Copy("c")
+                Assert.Equal({"c", "b", "a"}, Items(M))
+                Copy("a")
+                Assert.Equal({"a", "c", "b"}, Items(M))
+                Copy(" ") : Copy(vbCrLf)
+                Assert.Equal({"a", "c", "b"}, Items(M))
+                Copy("d")
+                Assert.Equal({"d", "a", "c"}, Items(M))
+
+                ' A non-number as the maximum brings an error, then an InputBox for a new one.
+                M.MaxEntries.Text = "viele"
+                Answer(Sub(ErrorBox)
+                           Answer(Sub(Input)
+                                      Input.Controls.OfType(Of TextBox)().First().Text = "2"
+                                      Input.DialogResult = DialogResult.OK
+                                  End Sub)
+                           ErrorBox.DialogResult = DialogResult.OK
+                       End Sub)
+                Copy("e")
+                Assert.Equal("2", M.MaxEntries.Text)
+                Assert.Equal({"e", "d"}, Items(M))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CopyBackThroughConfirmation()
+        Run(Sub()
+                Reset()
+                Dim M = StartMain()
+                M.Ausgabe.Items.AddRange({"eins", "zwei"})
+                M.Ausgabe.SelectedIndex = 1
+                CallPrivate(M, "Ausgabe_KeyDown", M.Ausgabe, New KeyEventArgs(Keys.Enter))
+                Pump(200)
+                Dim B = ZAManager.My.MyProject.Forms.Bestätigung
+                Assert.Equal("zwei", B.BAusgabe.Text)
+                B.BAusgabe.Text = ""
+                AnswerWith(DialogResult.OK)
+                B.Button1.PerformClick()
+                Assert.True(B.Visible)
+                B.BAusgabe.Text = "zwei bearbeitet"
+                B.Button1.PerformClick()
+                Assert.Equal("zwei bearbeitet", Clipboard.GetText())
+                Assert.False(B.Visible)
+
+                M.EintragOhneBestätigungZurückkopierenToolStripMenuItem.PerformClick()
+                M.Ausgabe.SelectedIndex = 0
+                CallPrivate(M, "Ausgabe_DoubleClick", M.Ausgabe, EventArgs.Empty)
+                Pump(200)
+                Assert.Equal("eins", Clipboard.GetText())
+                Assert.False(ZAManager.My.MyProject.Forms.Bestätigung.Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteEntriesAndClipboard()
+        Run(Sub()
+                Reset()
+                Dim M = StartMain()
+                ClickTrayIcon(M)
+                M.Ausgabe.Items.AddRange({"a", "b", "c", "d"})
+                M.Ausgabe.SetSelected(0, True) : M.Ausgabe.SetSelected(2, True)
+                M.Button2.PerformClick()
+                Assert.Equal({"b", "d"}, Items(M))
+
+                ' An entry that is on the clipboard is deleted only when the warning is answered Yes.
+                Clipboard.SetText("b")
+                M.Ausgabe.SetSelected(0, True)
+                AnswerWith(DialogResult.No)
+                M.Button2.PerformClick()
+                Assert.Equal({"b", "d"}, Items(M))
+                AnswerWith(DialogResult.Yes)
+                M.Button2.PerformClick()
+                Assert.Equal({"d"}, Items(M))
+                Assert.False(Clipboard.ContainsText())
+
+                Clipboard.SetText("x")
+                AnswerWith(DialogResult.Yes)
+                M.ListeKomplettLöschenToolStripMenuItem.PerformClick()
+                Assert.Equal({"x"}, Items(M))
+                M.AktuelleZwischenablageLeerenToolStripMenuItem.PerformClick()
+                Assert.False(Clipboard.ContainsText())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SearchIgnoresCase()
+        Run(Sub()
+                Reset()
+                Dim M = StartMain()
+                M.Ausgabe.Items.AddRange({"Apfel", "Birne", "apfelbaum"})
+                M.TextlisteDurchsuchenToolStripMenuItem.PerformClick()
+                Dim S = ZAManager.My.MyProject.Forms.Suche
+                S.SuchBegriff.Text = "APFEL"
+                S.Button1.PerformClick()
+                Assert.Equal({"Apfel", "apfelbaum"}, S.SuchErg.Items.Cast(Of String)().ToArray())
+                S.SuchErg.SelectedIndex = 1
+                CallPrivate(S, "SuchErg_DoubleClick", S.SuchErg, EventArgs.Empty)
+                Pump(200)
+                Assert.Equal("apfelbaum", ZAManager.My.MyProject.Forms.Bestätigung.BAusgabe.Text)
+            End Sub)
+    End Sub
+End Class
