@@ -179,6 +179,8 @@ Public Class Main
     End Sub
 
     Private Sub Main_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ' Mono raises Load again each time the window's handle is made anew (ShowInTaskbar changes).
+        If Not AppStarting Then Exit Sub
         For Each Arg As String In System.Environment.GetCommandLineArgs
             If Arg = "noupdate" Then
                 cmdnoupdate = True
