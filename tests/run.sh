@@ -13,12 +13,14 @@ mkdir -p "$HOME/.mono/registry/CurrentUser/software/microsoft/windows/currentver
 newer=$(stubs/update-server.sh 8391 "$home/reports.log" "$home/release/ZAManager.exe" "Neue Version")
 same=$(stubs/update-server.sh 8392 "$home/reports.log" src/bin/Debug/net48/ZAManager.exe)
 export ZAM_SERVER_NEWER=http://127.0.0.1:8391 ZAM_SERVER_SAME=http://127.0.0.1:8392 ZAM_SERVER_LOG=$home/reports.log
+# As the start script does, the program reaches the (same-version) update server through its proxy.
+export http_proxy=$ZAM_SERVER_SAME
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:78
   Xvfb "$DISPLAY" -screen 0 1280x800x24 >/dev/null 2>&1 & xvfb=$!
   sleep 1
 fi
-mono "$runner" tests/ZAManager.Tests/bin/Debug/net48/ZAManager.Tests.dll -parallel none -noshadow "$@"
+mono --debug "$runner" tests/ZAManager.Tests/bin/Debug/net48/ZAManager.Tests.dll -parallel none -noshadow "$@"
 rc=$?
 kill "$newer" "$same"
 [ -n "${xvfb:-}" ] && kill "$xvfb"

@@ -48,29 +48,33 @@ Public Module Programm
         Loop While Now < Until
     End Sub
 
-    ''' <summary>Closes every form and clears the program's state and its app-data folder.</summary>
+    ''' <summary>Closes every form, empties the clipboard and the app-data folder.</summary>
     Public Sub Reset()
         With ZAManager.My.MyProject.Forms
             .Bestätigung = Nothing : .BildBest = Nothing : .Crypt = Nothing : .EnCryptPW = Nothing
             .ShortZA = Nothing : .Suche = Nothing : .Info = Nothing : .Main = Nothing
         End With
-        ClearPic1() : ClearPic2() : ClearPic3() : ClearPic4() : ClearPic5() : ClearPic6()
-        Array.Clear(PicChecksum, 0, PicChecksum.Length)
-        CryptPW = Nothing : Restarted = False : SkipConfirm = False : Auswahl = Nothing
         If Directory.Exists(AppDataPath) Then Directory.Delete(AppDataPath, True)
         Clipboard.Clear()
     End Sub
 
-    ''' <summary>Starts the program as the application framework does: Main made, loaded and shown.</summary>
+    ''' <summary>
+    ''' Starts the program anew as the application framework does: the shared state of a new process,
+    ''' then Main made, loaded and shown.
+    ''' </summary>
     Public Function StartMain() As ZAManager.Main
         ZAManager.My.MyProject.Forms.Main = Nothing
+        Pump(100)
+        ClearPic1() : ClearPic2() : ClearPic3() : ClearPic4() : ClearPic5() : ClearPic6()
+        Array.Clear(PicChecksum, 0, PicChecksum.Length)
+        CryptPW = Nothing : Restarted = False : SkipConfirm = False : Auswahl = Nothing
         Dim M As ZAManager.Main = ZAManager.My.MyProject.Forms.Main
         M.Show()
         Pump(300)
         Return M
     End Function
 
-    '''<summary>The user's click on the tray icon, which shows the main window.</summary>
+    ''' <summary>The user's click on the tray icon, which shows the main window.</summary>
     Public Sub ClickTrayIcon(M As ZAManager.Main)
         CallPrivate(M, "Ico_Click", M.Ico, EventArgs.Empty)
         Pump(100)

@@ -1,0 +1,62 @@
+Public Class PictureTests
+    Private Function Jpeg(Fill As Color) As Byte()
+        Using Picture As New Bitmap(20, 20), G = Graphics.FromImage(Picture), Data As New MemoryStream
+            G.Clear(Fill)
+            Picture.Save(Data, Imaging.ImageFormat.Jpeg)
+            Return Data.ToArray()
+        End Using
+    End Function
+
+    Private Function ColorOf(Box As PictureBox) As Color
+        Return DirectCast(Box.Image, Bitmap).GetPixel(10, 10)
+    End Function
+
+    <Fact>
+    Public Sub SlotsAreRestoredClosedUpAndSavedAgain()
+        Run(Sub()
+                Reset()
+                Dim Store = Path.Combine(AppDataPath, "AppRestartStore")
+                Directory.CreateDirectory(Store)
+                File.WriteAllBytes(Path.Combine(Store, "Pic1.zam"), Jpeg(Color.Red))
+                File.WriteAllBytes(Path.Combine(Store, "Pic2.zam"), Jpeg(Color.Lime))
+                File.WriteAllBytes(Path.Combine(Store, "Pic3.zam"), Jpeg(Color.Blue))
+                For N = 4 To 6
+                    File.WriteAllBytes(Path.Combine(Store, "Pic" & N & ".zam"), {})
+                Next
+                File.WriteAllLines(Path.Combine(Store, "Hash.zam"), {"h1", "h2", "h3", "", "", ""})
+                File.WriteAllLines(Path.Combine(Store, "Text.zam"), {"gespeichert"})
+
+                Dim M = StartMain()
+                ClickTrayIcon(M)
+                Assert.True(M.TextlisteBeimBeendenSpeichernToolStripMenuItem1.Checked)
+                Assert.Equal({"gespeichert"}, M.Ausgabe.Items.Cast(Of String)().ToArray())
+                Assert.True(ColorOf(M.PictureBox3).B > 200)
+                Assert.Null(M.PictureBox4.Image)
+
+                CallPrivate(M, "PictureBox1_DoubleClick", M.PictureBox1, EventArgs.Empty)
+                Dim Preview = ZAManager.My.MyProject.Forms.BildBest
+                Assert.True(Preview.Visible)
+                Assert.Same(M.PictureBox1.Image, Preview.PictureBox1.Image)
+                Preview.Button2.PerformClick()
+
+                M.bPic2.PerformClick()
+                Assert.Equal({"h1", "h3", Nothing}, PicChecksum.Take(3).Select(Function(H) If(H = "", Nothing, H)).ToArray())
+                Assert.True(ColorOf(M.PictureBox2).B > 200)
+                Assert.Null(M.PictureBox3.Image)
+
+                M.BilderBlende.PerformClick()
+                Assert.False(M.BilderGroup.Visible)
+                Assert.Equal("Bilder einblenden >>", M.BilderBlende.Text)
+                M.BilderBlende.PerformClick()
+                Assert.True(M.BilderGroup.Visible)
+
+                AnswerWith(DialogResult.Yes)
+                M.BeendenToolStripMenuItem.PerformClick()
+                M = StartMain()
+                Assert.Equal({"gespeichert"}, M.Ausgabe.Items.Cast(Of String)().ToArray())
+                Assert.Equal("h3", PicChecksum(1))
+                Assert.True(ColorOf(M.PictureBox2).B > 200)
+                Assert.Null(M.PictureBox3.Image)
+            End Sub)
+    End Sub
+End Class
