@@ -30,6 +30,56 @@ Public Class CryptTests
             End Sub)
     End Sub
 
+    Private Sub AnswerPassword(Password As String)
+        Answer(Sub(Dialog)
+                   DirectCast(Dialog, ZAManager.EnCryptPW).pw.Text = Password
+                   DirectCast(Dialog, ZAManager.EnCryptPW).Button1.PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PasswordIsAskedAgainAndChecked()
+        Run(Sub()
+                Reset()
+                Dim M = StartMain()
+                ' Two different entries are refused; closing the dialog then turns encryption off.
+                M.TextlisteImmerVerschlüsseltSpeichernToolStripMenuItem.Checked = True
+                Dim C = ZAManager.My.MyProject.Forms.Crypt
+                C.Show()
+                C.pw1text.Text = "eins" : C.pw2text.Text = "zwei"
+                AnswerWith(DialogResult.OK)
+                C.Button1.PerformClick()
+                Assert.Null(CryptPW)
+                C.Close()
+                Assert.False(M.TextlisteImmerVerschlüsseltSpeichernToolStripMenuItem.Checked)
+
+                ' A list saved with one password: a wrong one brings "Fortfahren?", then the right one loads it.
+                CryptPW = ComputeHashofText("geheim", 4)
+                M.Ausgabe.Items.AddRange({"vertraulich"})
+                Dim FileName = Path.Combine(AppDataPath, "liste.zamtxt-enc")
+                CallPrivate(M, "SaveTextList", FileName, True)
+                M.Ausgabe.Items.Clear()
+                CryptPW = Nothing
+                AnswerPassword("falsch")
+                Answer(Sub(Retry)
+                           AnswerPassword("geheim")
+                           Retry.DialogResult = DialogResult.Yes
+                       End Sub)
+                CallPrivate(M, "LoadTextList", FileName, True)
+                Assert.Equal({"vertraulich"}, M.Ausgabe.Items.Cast(Of String)().ToArray())
+
+                ' The hash stored at exit (TK) asks for the password at the next start.
+                CryptPW = ComputeHashofText("geheim", 4)
+                AnswerWith(DialogResult.Yes)
+                M.BeendenToolStripMenuItem.PerformClick()
+                Assert.Contains("TK=" & ComputeHashofText(CryptPW, 3), File.ReadAllLines(Path.Combine(AppDataPath, "config.zam")))
+                AnswerPassword("geheim")
+                M = StartMain()
+                Assert.Equal(ComputeHashofText("geheim", 4), CryptPW)
+                Assert.True(M.TextlisteImmerVerschlüsseltSpeichernToolStripMenuItem.Checked)
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub HashesAndDecryptionRules()
         Assert.Equal("900150983cd24fb0d6963f7d28e17f72", ComputeHashofText("abc", 0))

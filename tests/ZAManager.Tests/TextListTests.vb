@@ -99,6 +99,37 @@ Public Class TextListTests
             End Sub)
     End Sub
 
+    Private Function Descendants(Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(C) {C}.Concat(Descendants(C)))
+    End Function
+
+    ''' <summary>Types a file name into the next file dialog and confirms it.</summary>
+    Private Sub ChooseFile(FileName As String)
+        Answer(Sub(Dialog)
+                   Dim All = Descendants(Dialog).ToList()
+                   All.OfType(Of ComboBox)().First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+                   All.OfType(Of Button)().First(Function(B) B.Text = "Save" Or B.Text = "Open").PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ListToFileAndBack()
+        Run(Sub()
+                Reset()
+                Dim M = StartMain()
+                M.Ausgabe.Items.AddRange({"eins", "zwei" & vbCrLf & "Zeilen"})
+                Dim FileName = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".zamtxt")
+                ChooseFile(FileName)
+                M.TextlisteSpeichernToolStripMenuItem.PerformClick()
+                Assert.Equal({"eins", "zwei<crlf>Zeilen"}, File.ReadAllLines(FileName))
+                M.Ausgabe.Items.Clear()
+                ChooseFile(FileName)
+                M.TextlisteLadenToolStripMenuItem.PerformClick()
+                File.Delete(FileName)
+                Assert.Equal({"eins", "zwei" & vbCrLf & "Zeilen"}, Items(M))
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub SearchIgnoresCase()
         Run(Sub()
