@@ -23,7 +23,7 @@ Public Module Programm
         Return T
     End Function
 
-    ''' <summary>Runs Body on the UI thread; its failure fails the test.</summary>
+    ''' <summary>Runs Body on the UI thread; its failure, or a minute without an end, fails the test.</summary>
     Public Sub Run(Body As Action)
         Dim Failure As ExceptionDispatchInfo = Nothing
         Dim Done As New ManualResetEventSlim()
@@ -35,7 +35,7 @@ Public Module Programm
                      End Try
                      Done.Set()
                  End Sub)
-        Done.Wait()
+        If Not Done.Wait(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("A window is still waiting for an answer.")
         If Failure IsNot Nothing Then Failure.Throw()
     End Sub
 
