@@ -16,9 +16,9 @@ export ZAM_SERVER_NEWER=http://127.0.0.1:8391 ZAM_SERVER_SAME=http://127.0.0.1:8
 # As the start script does, the program reaches the (same-version) update server through its proxy.
 export http_proxy=$ZAM_SERVER_SAME
 if [ -z "${DISPLAY:-}" ]; then
-  export DISPLAY=:78
-  Xvfb "$DISPLAY" -screen 0 1280x800x24 >/dev/null 2>&1 & xvfb=$!
-  sleep 1
+  Xvfb -displayfd 3 -screen 0 1280x800x24 3>"$home/display" >/dev/null 2>&1 & xvfb=$!
+  until [ -s "$home/display" ]; do sleep 0.2; done
+  export DISPLAY=:$(cat "$home/display")
 fi
 mono --debug "$runner" tests/ZAManager.Tests/bin/Debug/net48/ZAManager.Tests.dll -parallel none -noshadow "$@"
 rc=$?

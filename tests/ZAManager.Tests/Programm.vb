@@ -89,13 +89,12 @@ Public Module Programm
     Public Sub Answer(Reply As Action(Of Form))
         Dim Tick As New Windows.Forms.Timer With {.Interval = 100}
         AddHandler Tick.Tick, Sub()
-                                  For Each F As Form In Application.OpenForms
-                                      If F.Modal Then
-                                          Tick.Dispose()
-                                          Reply(F)
-                                          Exit For
-                                      End If
-                                  Next
+                                  ' A dialog closed after ShowDialog stays open, hidden, with Modal set.
+                                  Dim Open = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(F) F.Modal And F.Visible)
+                                  If Open IsNot Nothing Then
+                                      Tick.Dispose()
+                                      Reply(Open)
+                                  End If
                               End Sub
         Tick.Start()
     End Sub
