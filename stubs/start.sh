@@ -10,13 +10,13 @@ exe=${ZAM_EXE:-$here/../src/bin/Debug/net48/ZAManager.exe}
 mkdir -p "$HOME/.mono/registry/CurrentUser/software/microsoft/windows/currentversion/run"
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:${ZAM_DISPLAY:-77}
-  Xvfb "$DISPLAY" -screen 0 1280x800x24 >/dev/null 2>&1 &
+  Xvfb "$DISPLAY" -screen 0 1280x800x24 >/dev/null 2>&1 & desktop=$!
   sleep 1
-  trayer --edge top --align right --widthtype request --height 24 >/dev/null 2>&1 &
+  trayer --edge top --align right --widthtype request --height 24 >/dev/null 2>&1 & desktop="$desktop $!"
   sleep 1
 fi
 port=${ZAM_UPDATE_PORT:-8377}
 server=$("$here/update-server.sh" "$port" "${XDG_CONFIG_HOME:-$HOME/.config}/zam-update-server/reports.log" ${ZAM_RELEASE:+"$ZAM_RELEASE" "${ZAM_NOTES:-}"})
-trap 'kill "$server"' EXIT
+trap 'kill $server ${desktop:-}' EXIT
 export http_proxy=http://127.0.0.1:$port MONO_IOMAP=all
 mono "$exe" "$@"
