@@ -42,8 +42,8 @@ Module Kryptographie
     ''' </summary>
     Private Function CreateAes(Key As String) As Aes
         Dim Algo As Aes = Aes.Create()
-        Algo.Key = SHA256.Create().ComputeHash(Encoding.UTF8.GetBytes(Key))
-        Algo.IV = MD5.Create().ComputeHash(Encoding.UTF8.GetBytes(Key))
+        Algo.Key = CreateHash(2).ComputeHash(Encoding.UTF8.GetBytes(Key))
+        Algo.IV = CreateHash(0).ComputeHash(Encoding.UTF8.GetBytes(Key))
         Return Algo
     End Function
 

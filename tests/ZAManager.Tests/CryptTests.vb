@@ -26,7 +26,7 @@ Public Class CryptTests
 
                 M.Ausgabe.Items.Clear()
                 CallPrivate(M, "LoadTextList", FileName, False)
-                Assert.Equal(Entries, M.Ausgabe.Items.Cast(Of String)().ToArray())
+                Assert.Equal(Entries, Items(M))
             End Sub)
     End Sub
 
@@ -66,7 +66,7 @@ Public Class CryptTests
                            Retry.DialogResult = DialogResult.Yes
                        End Sub)
                 CallPrivate(M, "LoadTextList", FileName, True)
-                Assert.Equal({"vertraulich"}, M.Ausgabe.Items.Cast(Of String)().ToArray())
+                Assert.Equal({"vertraulich"}, Items(M))
 
                 ' The hash stored at exit (TK) asks for the password at the next start.
                 CryptPW = ComputeHashofText("geheim", 4)

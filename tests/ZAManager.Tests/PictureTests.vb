@@ -29,7 +29,7 @@ Public Class PictureTests
                 Dim M = StartMain()
                 ClickTrayIcon(M)
                 Assert.True(M.TextlisteBeimBeendenSpeichernToolStripMenuItem1.Checked)
-                Assert.Equal({"gespeichert"}, M.Ausgabe.Items.Cast(Of String)().ToArray())
+                Assert.Equal({"gespeichert"}, Items(M))
                 Assert.True(ColorOf(M.PictureBox3).B > 200)
                 Assert.Null(M.PictureBox4.Image)
 
@@ -53,7 +53,7 @@ Public Class PictureTests
                 AnswerWith(DialogResult.Yes)
                 M.BeendenToolStripMenuItem.PerformClick()
                 M = StartMain()
-                Assert.Equal({"gespeichert"}, M.Ausgabe.Items.Cast(Of String)().ToArray())
+                Assert.Equal({"gespeichert"}, Items(M))
                 Assert.Equal("h3", PicChecksum(1))
                 Assert.True(ColorOf(M.PictureBox2).B > 200)
                 Assert.Null(M.PictureBox3.Image)

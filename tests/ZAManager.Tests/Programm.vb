@@ -80,6 +80,11 @@ Public Module Programm
         Pump(100)
     End Sub
 
+    ''' <summary>The entries of Main's text list, top first.</summary>
+    Public Function Items(M As ZAManager.Main) As String()
+        Return M.Ausgabe.Items.Cast(Of String)().ToArray()
+    End Function
+
     Public Sub WriteConfig(Lines As String)
         Directory.CreateDirectory(AppDataPath)
         File.WriteAllText(AppDataPath & "\config.zam", Lines)

@@ -1,8 +1,4 @@
 Public Class TextListTests
-    Private Function Items(M As ZAManager.Main) As String()
-        Return M.Ausgabe.Items.Cast(Of String)().ToArray()
-    End Function
-
     ''' <summary>Puts text on the clipboard and lets the CheckClipBoard timer see it.</summary>
     Private Sub Copy(Text As String)
         Clipboard.SetText(Text)
