@@ -91,6 +91,7 @@ Partial Class Bestätigung
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.BAusgabe)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
         Me.MinimizeBox = False
         Me.Name = "Bestätigung"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen

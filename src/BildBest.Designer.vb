@@ -102,6 +102,7 @@ Partial Class BildBest
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.PictureBox1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
         Me.MinimizeBox = False
         Me.Name = "BildBest"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
