@@ -9,9 +9,10 @@ Public Class Crypt
         If OnExitNoPW = True Then
             main.TextlisteImmerVerschlüsseltSpeichernToolStripMenuItem.Checked = False
         End If
-        ' Cleared so a reused form never shows the previous entry.
+        ' Reset so a reused form never shows the previous entry nor keeps its match.
         pw1text.Text = Nothing
         pw2text.Text = Nothing
+        OnExitNoPW = True
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
