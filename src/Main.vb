@@ -672,14 +672,14 @@ Public Class Main
     End Sub
 
     Private Sub TextlisteSpeichernToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TextlisteSpeichernToolStripMenuItem.Click
-        TextSaveDialog.ShowDialog()
+        If TextSaveDialog.ShowDialog = DialogResult.Cancel Then Exit Sub
 
         SaveTextList(TextSaveDialog.FileName, True)
 
     End Sub
 
     Private Sub TextlisteLadenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TextlisteLadenToolStripMenuItem.Click
-        OpenFileDialog.ShowDialog()
+        If OpenFileDialog.ShowDialog = DialogResult.Cancel Then Exit Sub
 
         LoadTextList(OpenFileDialog.FileName, True)
 
