@@ -39,8 +39,8 @@ Public Class Main
     End Sub
 
     Private Sub setHide()
-        Me.Visible = False
         Me.ShowInTaskbar = False
+        Me.Visible = False
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
