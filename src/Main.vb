@@ -60,6 +60,7 @@ Public Class Main
         Pic5.Close()
         Pic6.Dispose()
         Pic6.Close()
+        Ico.Dispose()
 
         If UpdateAv Then
             Try
