@@ -19,4 +19,13 @@ port=${ZAM_UPDATE_PORT:-8377}
 server=$("$here/update-server.sh" "$port" "${XDG_CONFIG_HOME:-$HOME/.config}/zam-update-server/reports.log" ${ZAM_RELEASE:+"$ZAM_RELEASE" "${ZAM_NOTES:-}"})
 trap 'kill $server ${desktop:-}' EXIT
 export http_proxy=http://127.0.0.1:$port MONO_IOMAP=all
-mono "$exe" "$@"
+ZAM_START=$$ mono "$exe" "$@"
+# An update starts the new version from the program, with mono too: keep what this script started while
+# a mono process that carries ZAM_START still runs (xclip's serving copies carry it too, so only mono counts).
+started() {
+  for pid in $(pgrep mono); do
+    tr '\0' '\n' 2>/dev/null <"/proc/$pid/environ" | grep -qx "ZAM_START=$$" && return 0
+  done
+  return 1
+}
+while started; do sleep 1; done
