@@ -12,7 +12,7 @@ export HOME=$home XDG_CONFIG_HOME=$home/.config MONO_IOMAP=all
 mkdir -p "$HOME/.mono/registry/CurrentUser/software/microsoft/windows/currentversion/run"
 newer=$(stubs/update-server.sh 8391 "$home/reports.log" "$home/release/ZAManager.exe" "Neue Version")
 same=$(stubs/update-server.sh 8392 "$home/reports.log" src/bin/Debug/net48/ZAManager.exe)
-export ZAM_SERVER_NEWER=http://127.0.0.1:8391 ZAM_SERVER_SAME=http://127.0.0.1:8392 ZAM_SERVER_LOG=$home/reports.log
+export ZAM_SERVER_NEWER=http://127.0.0.1:8391 ZAM_SERVER_SAME=http://127.0.0.1:8392 ZAM_SERVER_LOG=$home/reports.log ZAM_SERVER_RELEASE=$home/release/ZAManager.exe
 # As the start script does, the program reaches the (same-version) update server through its proxy.
 export http_proxy=$ZAM_SERVER_SAME
 if [ -z "${DISPLAY:-}" ]; then

@@ -27,6 +27,16 @@ Public Class CryptTests
                 M.Ausgabe.Items.Clear()
                 CallPrivate(M, "LoadTextList", FileName, False)
                 Assert.Equal(Entries, Items(M))
+
+                ' Turned off and on again, Crypt closed without an entry turns it off.
+                M.TextlisteImmerVerschlüsseltSpeichernToolStripMenuItem.PerformClick()
+                Answer(Sub(Box)
+                           Answer(Sub(Dialog) Dialog.Close())
+                           Box.DialogResult = DialogResult.Yes
+                       End Sub)
+                M.TextlisteImmerVerschlüsseltSpeichernToolStripMenuItem.PerformClick()
+                Assert.False(M.TextlisteImmerVerschlüsseltSpeichernToolStripMenuItem.Checked)
+                Assert.Null(CryptPW)
             End Sub)
     End Sub
 

@@ -37,7 +37,8 @@ Public Class PictureTests
                 Dim Preview = ZAManager.My.MyProject.Forms.BildBest
                 Assert.True(Preview.Visible)
                 Assert.Same(M.PictureBox1.Image, Preview.PictureBox1.Image)
-                Preview.Button2.PerformClick()
+                PressKey(Preview, "Escape")
+                Assert.False(Preview.Visible)
 
                 M.bPic2.PerformClick()
                 Assert.Equal({"h1", "h3", Nothing}, PicChecksum.Take(3).Select(Function(H) If(H = "", Nothing, H)).ToArray())
@@ -57,6 +58,48 @@ Public Class PictureTests
                 Assert.Equal("h3", PicChecksum(1))
                 Assert.True(ColorOf(M.PictureBox2).B > 200)
                 Assert.Null(M.PictureBox3.Image)
+            End Sub)
+    End Sub
+
+    ''' <summary>Puts a PNG of one colour on the clipboard as another program does, and lets the timer see it.</summary>
+    Private Sub CopyPng(Fill As Color)
+        Dim FileName = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
+        Using Picture As New Bitmap(20, 20), G = Graphics.FromImage(Picture)
+            G.Clear(Fill)
+            Picture.Save(FileName, Imaging.ImageFormat.Png)
+        End Using
+        Command("xclip", "-selection clipboard -t image/png -i " & FileName)
+        File.Delete(FileName)
+        Pump(1300)
+    End Sub
+
+    Private Function ClipboardPng() As Bitmap
+        Return New Bitmap(New MemoryStream(Command("xclip", "-selection clipboard -t image/png -o")))
+    End Function
+
+    <Fact>
+    Public Sub ClipboardImagesFillTheSlotsAndGoBack()
+        Run(Sub()
+                Reset()
+                Dim M = StartMain()
+                CopyPng(Color.Red)
+                Assert.True(ColorOf(M.PictureBox1).R > 200)
+                CopyPng(Color.Blue)
+                Assert.True(ColorOf(M.PictureBox1).B > 200)
+                Assert.True(ColorOf(M.PictureBox2).R > 200)
+                ' An image that a slot already holds is skipped.
+                CopyPng(Color.Red)
+                Assert.True(ColorOf(M.PictureBox1).B > 200)
+                Assert.Null(M.PictureBox3.Image)
+
+                CallPrivate(M, "PictureBox1_DoubleClick", M.PictureBox1, EventArgs.Empty)
+                ZAManager.My.MyProject.Forms.BildBest.Button1.PerformClick()
+                Assert.True(ClipboardPng().GetPixel(10, 10).B > 200)
+
+                M.VorschauUeberspringenToolStripMenuItem.PerformClick()
+                CallPrivate(M, "PictureBox2_DoubleClick", M.PictureBox2, EventArgs.Empty)
+                Assert.True(ClipboardPng().GetPixel(10, 10).R > 200)
+                Assert.False(ZAManager.My.MyProject.Forms.BildBest.Visible)
             End Sub)
     End Sub
 End Class

@@ -112,4 +112,42 @@ Public Module Programm
     Public Function CallPrivate(Target As Object, Name As String, ParamArray Args() As Object) As Object
         Return Target.GetType().GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, Args)
     End Function
+
+    Private Function Descendants(Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(C) {C}.Concat(Descendants(C)))
+    End Function
+
+    ''' <summary>Types a file name into the next file dialog and confirms it; AndThen runs just before.</summary>
+    Public Sub ChooseFile(FileName As String, Optional AndThen As Action = Nothing)
+        Answer(Sub(Dialog)
+                   Dim All = Descendants(Dialog).ToList()
+                   All.OfType(Of ComboBox)().First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+                   If AndThen IsNot Nothing Then AndThen()
+                   All.OfType(Of Button)().First(Function(B) B.Text = "Save" Or B.Text = "Open").PerformClick()
+               End Sub)
+    End Sub
+
+    ''' <summary>Runs a command as another program on the display would, while the forms go on answering; returns its output.</summary>
+    Public Function Command(FileName As String, Arguments As String) As Byte()
+        Dim P = Process.Start(New ProcessStartInfo(FileName, Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim Output As New MemoryStream
+        Dim Reading = P.StandardOutput.BaseStream.CopyToAsync(Output)
+        Do Until P.WaitForExit(10)
+            Application.DoEvents()
+        Loop
+        ' xclip -i leaves a copy of itself serving the clipboard, which keeps the output open.
+        If Not Arguments.Contains(" -i") Then Reading.Wait()
+        Return Output.ToArray()
+    End Function
+
+    ''' <summary>The text on the clipboard, as another program reads it.</summary>
+    Public Function ClipboardText() As String
+        Return Text.Encoding.UTF8.GetString(Command("xclip", "-selection clipboard -o"))
+    End Function
+
+    ''' <summary>A key pressed by the user in the window of Target.</summary>
+    Public Sub PressKey(Target As Form, Key As String)
+        Command("xdotool", "key --window " & Target.Handle.ToInt64() & " " & Key)
+        Pump(200)
+    End Sub
 End Module

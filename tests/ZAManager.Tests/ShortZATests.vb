@@ -15,7 +15,7 @@ Public Class ShortZATests
                 Assert.Equal("zwei", S.ZAPreview.Text)
                 CallPrivate(S, "ZAPreview_KeyDown", S.ZAPreview, New KeyEventArgs(Keys.Right))
                 CallPrivate(S, "ZAPreview_KeyDown", S.ZAPreview, New KeyEventArgs(Keys.Enter))
-                Assert.Equal("drei", Clipboard.GetText())
+                Assert.Equal("drei", ClipboardText())
                 Assert.False(S.Visible)
             End Sub)
     End Sub

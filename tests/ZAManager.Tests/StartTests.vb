@@ -23,6 +23,9 @@ Public Class StartTests
                 Assert.True(M.Visible)
                 M.Button4.PerformClick()
                 Assert.False(M.Visible)
+                ' No dead copy of the window stays on the screen.
+                Pump(500)
+                Assert.Empty(Command("xdotool", "search --onlyvisible --name ^ZA-Manager$"))
                 ClickTrayIcon(M)
                 AnswerWith(DialogResult.No)
                 M.BeendenToolStripMenuItem.PerformClick()

@@ -52,14 +52,19 @@ Public Class TextListTests
                 Assert.True(B.Visible)
                 B.BAusgabe.Text = "zwei bearbeitet"
                 B.Button1.PerformClick()
-                Assert.Equal("zwei bearbeitet", Clipboard.GetText())
+                Assert.Equal("zwei bearbeitet", ClipboardText())
+                Assert.False(B.Visible)
+                CallPrivate(M, "Ausgabe_KeyDown", M.Ausgabe, New KeyEventArgs(Keys.Enter))
+                Pump(200)
+                B = ZAManager.My.MyProject.Forms.Bestätigung
+                PressKey(B, "Escape")
                 Assert.False(B.Visible)
 
                 M.EintragOhneBestätigungZurückkopierenToolStripMenuItem.PerformClick()
-                M.Ausgabe.SelectedIndex = 0
+                M.Ausgabe.SelectedItem = "eins"
                 CallPrivate(M, "Ausgabe_DoubleClick", M.Ausgabe, EventArgs.Empty)
                 Pump(200)
-                Assert.Equal("eins", Clipboard.GetText())
+                Assert.Equal("eins", ClipboardText())
                 Assert.False(ZAManager.My.MyProject.Forms.Bestätigung.Visible)
             End Sub)
     End Sub
@@ -84,28 +89,15 @@ Public Class TextListTests
                 AnswerWith(DialogResult.Yes)
                 M.Button2.PerformClick()
                 Assert.Equal({"d"}, Items(M))
-                Assert.False(Clipboard.ContainsText())
+                Assert.Equal("", ClipboardText())
 
                 Clipboard.SetText("x")
                 AnswerWith(DialogResult.Yes)
                 M.ListeKomplettLöschenToolStripMenuItem.PerformClick()
                 Assert.Equal({"x"}, Items(M))
                 M.AktuelleZwischenablageLeerenToolStripMenuItem.PerformClick()
-                Assert.False(Clipboard.ContainsText())
+                Assert.Equal("", ClipboardText())
             End Sub)
-    End Sub
-
-    Private Function Descendants(Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(C) {C}.Concat(Descendants(C)))
-    End Function
-
-    ''' <summary>Types a file name into the next file dialog and confirms it.</summary>
-    Private Sub ChooseFile(FileName As String)
-        Answer(Sub(Dialog)
-                   Dim All = Descendants(Dialog).ToList()
-                   All.OfType(Of ComboBox)().First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
-                   All.OfType(Of Button)().First(Function(B) B.Text = "Save" Or B.Text = "Open").PerformClick()
-               End Sub)
     End Sub
 
     <Fact>
@@ -118,8 +110,14 @@ Public Class TextListTests
                 ChooseFile(FileName)
                 M.TextlisteSpeichernToolStripMenuItem.PerformClick()
                 Assert.Equal({"eins", "zwei<crlf>Zeilen"}, File.ReadAllLines(FileName))
+                ' Cancel writes and loads nothing, though the dialogs keep the last file name.
                 M.Ausgabe.Items.Clear()
+                AnswerWith(DialogResult.Cancel)
+                M.TextlisteSpeichernToolStripMenuItem.PerformClick()
+                Assert.Equal({"eins", "zwei<crlf>Zeilen"}, File.ReadAllLines(FileName))
                 ChooseFile(FileName)
+                M.TextlisteLadenToolStripMenuItem.PerformClick()
+                AnswerWith(DialogResult.Cancel)
                 M.TextlisteLadenToolStripMenuItem.PerformClick()
                 File.Delete(FileName)
                 Assert.Equal({"eins", "zwei" & vbCrLf & "Zeilen"}, Items(M))
