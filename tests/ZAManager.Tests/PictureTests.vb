@@ -1,8 +1,8 @@
 Public Class PictureTests
-    Private Function Jpeg(Fill As Color) As Byte()
-        Using Picture As New Bitmap(20, 20), G = Graphics.FromImage(Picture), Data As New MemoryStream
+    Private Function Picture(Fill As Color, Format As Imaging.ImageFormat) As Byte()
+        Using Canvas As New Bitmap(20, 20), G = Graphics.FromImage(Canvas), Data As New MemoryStream
             G.Clear(Fill)
-            Picture.Save(Data, Imaging.ImageFormat.Jpeg)
+            Canvas.Save(Data, Format)
             Return Data.ToArray()
         End Using
     End Function
@@ -17,9 +17,9 @@ Public Class PictureTests
                 Reset()
                 Dim Store = Path.Combine(AppDataPath, "AppRestartStore")
                 Directory.CreateDirectory(Store)
-                File.WriteAllBytes(Path.Combine(Store, "Pic1.zam"), Jpeg(Color.Red))
-                File.WriteAllBytes(Path.Combine(Store, "Pic2.zam"), Jpeg(Color.Lime))
-                File.WriteAllBytes(Path.Combine(Store, "Pic3.zam"), Jpeg(Color.Blue))
+                File.WriteAllBytes(Path.Combine(Store, "Pic1.zam"), Picture(Color.Red, Imaging.ImageFormat.Jpeg))
+                File.WriteAllBytes(Path.Combine(Store, "Pic2.zam"), Picture(Color.Lime, Imaging.ImageFormat.Jpeg))
+                File.WriteAllBytes(Path.Combine(Store, "Pic3.zam"), Picture(Color.Blue, Imaging.ImageFormat.Jpeg))
                 For N = 4 To 6
                     File.WriteAllBytes(Path.Combine(Store, "Pic" & N & ".zam"), {})
                 Next
@@ -64,10 +64,7 @@ Public Class PictureTests
     ''' <summary>Puts a PNG of one colour on the clipboard as another program does, and lets the timer see it.</summary>
     Private Sub CopyPng(Fill As Color)
         Dim FileName = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
-        Using Picture As New Bitmap(20, 20), G = Graphics.FromImage(Picture)
-            G.Clear(Fill)
-            Picture.Save(FileName, Imaging.ImageFormat.Png)
-        End Using
+        File.WriteAllBytes(FileName, Picture(Fill, Imaging.ImageFormat.Png))
         Command("xclip", "-selection clipboard -t image/png -i " & FileName)
         File.Delete(FileName)
         Pump(1300)
