@@ -170,7 +170,7 @@ Public Class Main
         'Write List
         If TextlisteBeimBeendenSpeichernToolStripMenuItem1.Checked And ForceNoSave = False Then
             SaveCapturedData()
-        ElseIf ForceNoSave = False Then
+        ElseIf ForceNoSave = False And Not RestartApp Then
             If IO.Directory.Exists(AppDataPath & "\AppRestartStore") Then
                 IO.Directory.Delete(AppDataPath & "\AppRestartStore", True)
             End If

@@ -60,6 +60,8 @@ Public Class NetWebTests
                 NewVersion.WaitForExit()
                 File.Delete(Target)
                 Assert.NotEmpty(Window)
+                ' The restart keeps the stored list, also with "Textliste beim Beenden speichern" off.
+                Assert.True(File.Exists(Path.Combine(AppDataPath, "AppRestartStore", "Text.zam")))
             End Sub)
     End Sub
 End Class
