@@ -842,6 +842,7 @@ Public Class Main
                 If Ausgabe.Items.Contains(My.Computer.Clipboard.GetText) = False And My.Computer.Clipboard.GetText <> vbNullString Then
                     Ausgabe.Items.Add(My.Computer.Clipboard.GetText)
                 End If
+                Exit Do
             Catch ex As Exception
                 ClipBoardRetry = ClipBoardRetry + 1
                 Threading.Thread.Sleep(300)
