@@ -928,6 +928,8 @@ Public Class Main
 
             If Not UserDat And Not CryptPW = vbNullString Then
                 SaveFile &= "-enc"
+            ElseIf Not UserDat Then
+                IO.File.Delete(SaveFile & "-enc")
             End If
 
             Dim SaveData(Ausgabe.Items.Count - 1) As String

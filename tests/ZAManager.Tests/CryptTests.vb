@@ -37,6 +37,14 @@ Public Class CryptTests
                 M.TextlisteImmerVerschlüsseltSpeichernToolStripMenuItem.PerformClick()
                 Assert.False(M.TextlisteImmerVerschlüsseltSpeichernToolStripMenuItem.Checked)
                 Assert.Null(CryptPW)
+
+                ' Saved later without a password, the list replaces the encrypted one.
+                M.Ausgabe.Items.RemoveAt(0)
+                CallPrivate(M, "SaveTextList", FileName, False)
+                Assert.False(File.Exists(FileName & "-enc"))
+                M.Ausgabe.Items.Clear()
+                CallPrivate(M, "LoadTextList", FileName, False)
+                Assert.Equal(Entries.Skip(1), Items(M))
             End Sub)
     End Sub
 
