@@ -118,7 +118,7 @@ Public Class NetWeb
             Dim webBase As New WebClient
             webBase.Proxy = WebRequest.GetSystemWebProxy()
             webBase.Headers.Add("Content-Type", "application/x-www-form-urlencoded")
-            Dim postData As String = "n=" & AppName & "&e=" & RepError
+            Dim postData As String = "n=" & Uri.EscapeDataString(AppName) & "&e=" & Uri.EscapeDataString(RepError)
             webBase.UploadString("https://api.vendor.example/reporterror.php", postData)
 
             Return "1"

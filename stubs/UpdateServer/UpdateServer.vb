@@ -83,7 +83,7 @@ Module UpdateServer
     Private Sub Answer(Net As Stream, Method As String, PathName As String, Query As Specialized.NameValueCollection, Body As String)
         If Method = "POST" Then
             SyncLock LogLock
-                File.AppendAllText(LogFile, PathName & " " & Body & vbLf)
+                File.AppendAllText(LogFile, PathName & " " & Web.HttpUtility.UrlDecode(Body) & vbLf)
             End SyncLock
             Reply(Net, "200 OK", Encoding.UTF8.GetBytes("1"))
         ElseIf PathName = "/appvers.php" Then
