@@ -5,8 +5,11 @@ Public Class BildBest
     ''' </summary>
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         PicSaveBack = True
-        My.Computer.Clipboard.SetImage(PictureBox1.Image)
-        PicSaveBack = False
+        Try
+            My.Computer.Clipboard.SetImage(PictureBox1.Image)
+        Finally
+            PicSaveBack = False
+        End Try
         Me.Close()
     End Sub
 
