@@ -261,7 +261,7 @@ Public Class Main
 
     Private Sub UpdateMeldung_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles UpdateMeldung.DoWork
         Try
-            If Not Restarted Then
+            If Not Restarted Or ManCheckUpdate Then
                 Dim UpdateMSG As Integer = CheckUpdate(cmdnoupdate, False, "za-manager", AppVersInfo, PrgName, "http://www.zam-tools.example/?g=za-manager", "", "", "")
                 If UpdateMSG = 3 Then
                     UpdateAv = True
