@@ -569,7 +569,7 @@ Public Class Main
                     zwvgl = akt
 
                     'Längenberechnung
-                    LenZwischenVar = akt.Length
+                    LenZwischenVar = TextRenderer.MeasureText(akt, Ausgabe.Font).Width
                     Ausgabe.HorizontalExtent = LenZwischenVar
 
                     'Höchstbeschränkung/Circle
