@@ -86,8 +86,8 @@ Public Class Main
             End If
         End If
 
-        Dim ConfPos1 As String = Nothing
-        Dim ConfPos2 As String = Nothing
+        Dim OnTop As String = Nothing
+        Dim HideMini As String = Nothing
         Dim PosX As String = Nothing
         Dim PosY As String = Nothing
         Dim StrtMode As String = Nothing
@@ -106,14 +106,14 @@ Public Class Main
 
         'Reading Config
         If ImmerImVordergrundHaltenToolStripMenuItem.Checked Then
-            ConfPos1 = "1"
+            OnTop = "1"
         Else
-            ConfPos1 = "0"
+            OnTop = "0"
         End If
         If AusblendenStattMinimierenToolStripMenuItem.Checked Then
-            ConfPos2 = "1"
+            HideMini = "1"
         Else
-            ConfPos2 = "0"
+            HideMini = "0"
         End If
         If ShowPics Then
             ShPic = "1"
@@ -160,7 +160,7 @@ Public Class Main
             NeedConf = "0"
         End If
 
-        ConfigData = "x=" & PosX & vbNewLine & "y=" & PosY & vbNewLine & "StartMode=" & StrtMode & vbNewLine & "TopMost=" & ConfPos1 & vbNewLine & "ShowPics=" & ShPic & vbNewLine & "HideIfMini=" & ConfPos2 & vbNewLine & "Hide=" & App & vbNewLine & "Retention=" & MaxEntries.Text & vbNewLine & "AutoSavePicture=" & SvPic & vbNewLine & "SCopen=" & SaveSC & vbNewLine & "SCopenSZA=" & SaveSCSZA & vbNewLine & "SCf1=" & SCf1 & vbNewLine & "SCf2=" & SCf2 & vbNewLine & "SCf3=" & SCf3 & vbNewLine & "QuickInfo=" & Qinfo & vbNewLine & "AutoSave=" & ABSave & vbNewLine & "Confirmation=" & NeedConf
+        ConfigData = "x=" & PosX & vbNewLine & "y=" & PosY & vbNewLine & "StartMode=" & StrtMode & vbNewLine & "TopMost=" & OnTop & vbNewLine & "ShowPics=" & ShPic & vbNewLine & "HideIfMini=" & HideMini & vbNewLine & "Hide=" & App & vbNewLine & "Retention=" & MaxEntries.Text & vbNewLine & "AutoSavePicture=" & SvPic & vbNewLine & "SCopen=" & SaveSC & vbNewLine & "SCopenSZA=" & SaveSCSZA & vbNewLine & "SCf1=" & SCf1 & vbNewLine & "SCf2=" & SCf2 & vbNewLine & "SCf3=" & SCf3 & vbNewLine & "QuickInfo=" & Qinfo & vbNewLine & "AutoSave=" & ABSave & vbNewLine & "Confirmation=" & NeedConf
         If Not CryptPW = vbNullString And Not TextlisteBeimBeendenSpeichernToolStripMenuItem1.Checked Then
             ConfigData = ConfigData & vbNewLine & "TK=" & ComputeHashofText(CryptPW, 3)
         End If
@@ -289,7 +289,7 @@ Public Class Main
 
                     'Update
                     Dim DwlPath As String = HTTPStringGet("https://www.zam-tools.example/api/appvers.php", "a=za-manager&v=dwl", "", "", "")
-                    Dim VDwlPath As String = HTTPStringGet("https://www.zam-tools.example/api/appvers.php", "a=za-manager&v=id", "", "", "")
+                    Dim DwlId As String = HTTPStringGet("https://www.zam-tools.example/api/appvers.php", "a=za-manager&v=id", "", "", "")
 
                     'Get new Version as String
                     Dim VerG As String = Nothing
@@ -306,7 +306,7 @@ Public Class Main
                     VerG = ComputeHashofText(VerG, 4)
 
                     'Check if Hash is Equal to Version Control Group & delete if downloaded File not match
-                    If Not VDwlPath = VerG Then
+                    If Not DwlId = VerG Then
                         IO.File.Delete(NewVersUpdatePath)
                         MsgBox("Das heruntergeladene Update konnte nicht verifiziert werden! Der Updatevorgang ist fehlgeschlagen!", MsgBoxStyle.Critical)
                         UpdateAv = False
@@ -811,7 +811,7 @@ Public Class Main
         End If
     End Sub
 
-    Private Sub InhalteGegenVerlustBeiAbsturtzSichernToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InhalteGegenVerlustBeiAbsturzSichernToolStripMenuItem.Click
+    Private Sub InhalteGegenVerlustBeiAbsturzSichernToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InhalteGegenVerlustBeiAbsturzSichernToolStripMenuItem.Click
         If InhalteGegenVerlustBeiAbsturzSichernToolStripMenuItem.Checked Then
             Save.Enabled = True
         Else
@@ -1004,8 +1004,8 @@ Public Class Main
             ClpVar = ClpVar + 1
         Next
 
-        For Each ConfirmetQuot As String In ConfQuots
-            Ausgabe.Items.Remove(ConfirmetQuot)
+        For Each ConfirmedQuot As String In ConfQuots
+            Ausgabe.Items.Remove(ConfirmedQuot)
         Next
     End Sub
 
@@ -1121,7 +1121,7 @@ Public Class Main
         Dim PicEmptyCounter As Integer = 0
         Dim ExistingStream As String = Nothing
         Dim CompatStream As String = Nothing
-        Dim PicNowExistInSteam As Boolean = False
+        Dim PicNowExistInStream As Boolean = False
 
         Do
             If Pic1.Length = 0 Then
@@ -1199,10 +1199,10 @@ Public Class Main
             Next
 
             If CompatStream = ExistingStream Then
-                PicNowExistInSteam = True
+                PicNowExistInStream = True
             End If
 
-        Loop Until PicNowExistInSteam
+        Loop Until PicNowExistInStream
 
         ArrangePic()
     End Sub

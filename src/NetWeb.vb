@@ -114,7 +114,7 @@ Public Class NetWeb
         Try
             If My.Computer.Network.IsAvailable = False Then Return "0"
             ' The callback is process-wide and applies to every later HTTPS request.
-            InternalFunctions.IgnoreCertVal()
+            InternalFunctions.SetCertValidation()
             Dim webBase As New WebClient
             webBase.Proxy = WebRequest.GetSystemWebProxy()
             webBase.Headers.Add("Content-Type", "application/x-www-form-urlencoded")
@@ -128,12 +128,12 @@ Public Class NetWeb
     End Function
 End Class
 Class InternalFunctions
-    Public Shared Function ignoreCert(ByVal sender As Object, ByVal cert As X509Certificate, ByVal chain As X509Chain, ByVal errors As _
+    Public Shared Function CertIsValid(ByVal sender As Object, ByVal cert As X509Certificate, ByVal chain As X509Chain, ByVal errors As _
          SslPolicyErrors) As Boolean
         ' Accepts a server certificate only when no SSL policy error is reported.
         Return errors = SslPolicyErrors.None
     End Function
-    Public Shared Sub IgnoreCertVal()
-        ServicePointManager.ServerCertificateValidationCallback = AddressOf ignoreCert
+    Public Shared Sub SetCertValidation()
+        ServicePointManager.ServerCertificateValidationCallback = AddressOf CertIsValid
     End Sub
 End Class
