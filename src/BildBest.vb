@@ -37,8 +37,7 @@ Public Class BildBest
         Try
             ' Cancel writes nothing; save errors appear as a message and the dialog stays open.
             If SaveFileDialog.ShowDialog() = DialogResult.Cancel Then Exit Sub
-            Dim SaveFN = SaveFileDialog.FileName
-            PictureBox1.Image.Save(SaveFN)
+            PictureBox1.Image.Save(SaveFileDialog.FileName)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try

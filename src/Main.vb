@@ -484,10 +484,6 @@ Public Class Main
             TextSaveDialog.Filter = "ZA-Manager Textlisten|*.zamtxt"
         End If
 
-        'Getting WorkingArea for visible screen
-        Dim ScreenHeight As Integer = My.Computer.Screen.WorkingArea.Y + Me.Size.Height
-        Dim ScreenWidth As Integer = My.Computer.Screen.WorkingArea.X + Me.Size.Width
-
         AppStarting = False
     End Sub
 
@@ -532,9 +528,7 @@ Public Class Main
             If My.Computer.Clipboard.ContainsText() Then
 
                 Dim akt As String = My.Computer.Clipboard.GetText
-                Dim LenZwischenVar As Integer 'Wert/Länge vom Clipboard 
                 Dim AktleerVar As Boolean = True 'Sonstiger Zeichencheck
-                Dim AktLeftVar As Integer = akt.Length - 1 'Wert/Länge vom Clipboard - 1 (0 anstelle von 1)
 
                 'Leerzeichencheck 1
                 If akt = " " Then
@@ -546,7 +540,7 @@ Public Class Main
                 End If
 
                 'Sonstiger Zeichencheck
-                For I As Integer = 0 To AktLeftVar
+                For I As Integer = 0 To akt.Length - 1
                     If Not akt(I) = vbCrLf And Not akt(I) = vbCr And Not akt(I) = vbLf Then
                         AktleerVar = False
                     End If
@@ -569,8 +563,7 @@ Public Class Main
                     zwvgl = akt
 
                     'Längenberechnung
-                    LenZwischenVar = TextRenderer.MeasureText(akt, Ausgabe.Font).Width
-                    Ausgabe.HorizontalExtent = LenZwischenVar
+                    Ausgabe.HorizontalExtent = TextRenderer.MeasureText(akt, Ausgabe.Font).Width
 
                     'Höchstbeschränkung/Circle
                     Ausgabe.Items.Insert(0, akt)
@@ -953,7 +946,7 @@ Public Class Main
             Dim AutoStartExistingApp As String = AppDataPath & "\za-manager.exe"
             If IO.File.Exists(AutoStartExistingApp) Then
                 Dim fileverAutoStart As FileVersionInfo = FileVersionInfo.GetVersionInfo(AutoStartExistingApp)
-                If Not My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Build & "." & My.Application.Info.Version.Revision = fileverAutoStart.FileVersion Then
+                If Not AppVersInfo = fileverAutoStart.FileVersion Then
                     IO.File.Copy(Application.ExecutablePath, AppDataPath & "\za-manager.exe", True)
                 End If
             End If
@@ -968,13 +961,8 @@ Public Class Main
             IO.Directory.CreateDirectory(RestartDir)
         End If
 
-        Dim SaveArray(5) As String
-
         SaveTextList(RestartDir & "\Text.zam", False)
 
-        For C As Byte = 0 To 5
-            SaveArray(C) = PicChecksum(C)
-        Next
         IO.File.WriteAllBytes(RestartDir & "\Pic1.zam", Pic1.GetBuffer)
         IO.File.WriteAllBytes(RestartDir & "\Pic2.zam", Pic2.GetBuffer)
         IO.File.WriteAllBytes(RestartDir & "\Pic3.zam", Pic3.GetBuffer)
@@ -982,7 +970,7 @@ Public Class Main
         IO.File.WriteAllBytes(RestartDir & "\Pic5.zam", Pic5.GetBuffer)
         IO.File.WriteAllBytes(RestartDir & "\Pic6.zam", Pic6.GetBuffer)
 
-        IO.File.WriteAllLines(RestartDir & "\Hash.zam", SaveArray)
+        IO.File.WriteAllLines(RestartDir & "\Hash.zam", PicChecksum)
     End Sub
 
     Private Sub DeleteSelectedItemsFromList()

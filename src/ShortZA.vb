@@ -72,9 +72,9 @@ Public Class ShortZA
 
         ' The margins keep the preview inside the frame; the minimum size 409 x 357 gives a 369 x
         ' 295 preview.
-        Dim FormHeight As Integer = CInt(Me.Size.Height) - 62
+        Dim FormHeight As Integer = Me.Size.Height - 62
 
-        Dim FormWidth As Integer = CInt(Me.Size.Width) - 40
+        Dim FormWidth As Integer = Me.Size.Width - 40
 
         ZAPreview.Size = New System.Drawing.Size(FormWidth, FormHeight)
     End Sub

@@ -19,7 +19,7 @@ Public Class Suche
         Dim temp As String = Nothing
         SuchErg.Items.Clear()
 
-        For x = 0 To (CInt(Main.Ausgabe.Items.Count) - 1)
+        For x = 0 To Main.Ausgabe.Items.Count - 1
 
             temp = CStr(Main.Ausgabe.Items.Item(CInt(x)))
             If LCase(temp).Contains(LCase(SuchBegriff.Text)) Then
