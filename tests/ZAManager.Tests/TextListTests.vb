@@ -91,7 +91,7 @@ Public Class TextListTests
                 Assert.Equal({"d"}, Items(M))
                 Assert.Equal("", ClipboardText())
 
-                Clipboard.SetText("x")
+                Copy("x")
                 AnswerWith(DialogResult.Yes)
                 M.ListeKomplettLöschenToolStripMenuItem.PerformClick()
                 Assert.Equal({"x"}, Items(M))
